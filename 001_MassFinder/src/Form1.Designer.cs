@@ -275,6 +275,7 @@ namespace MassFinder
             // 
             // NoMassGridView
             // 
+            this.NoMassGridView.AllowUserToAddRows = false;
             this.NoMassGridView.AllowUserToDeleteRows = false;
             dataGridViewCellStyle2.BackColor = System.Drawing.Color.FromArgb(((int)(((byte)(224)))), ((int)(((byte)(224)))), ((int)(((byte)(224)))));
             this.NoMassGridView.AlternatingRowsDefaultCellStyle = dataGridViewCellStyle2;
@@ -302,6 +303,7 @@ namespace MassFinder
             // 
             // CompareGrid
             // 
+            this.CompareGrid.AllowUserToAddRows = false;
             this.CompareGrid.AllowUserToDeleteRows = false;
             dataGridViewCellStyle4.BackColor = System.Drawing.Color.FromArgb(((int)(((byte)(224)))), ((int)(((byte)(224)))), ((int)(((byte)(224)))));
             this.CompareGrid.AlternatingRowsDefaultCellStyle = dataGridViewCellStyle4;

@@ -1106,7 +1106,6 @@ namespace MassFinder
 
                     cnn.Close();
                     cnn.Open();
-                    cmd.ExecuteNonQuery();
                     adapter.SelectCommand = cmd;
                     
                     // select queryji za prikaz imported data u gridu
@@ -1114,10 +1113,6 @@ namespace MassFinder
                     DataTable table = new DataTable();
                     adapter.Fill(table);
                     resultgrid_ref.DataSource = table;
-
-                    // micanje zadnjeg (praznog) retka CSV tablice iz prikaza
-                    DataRow gridTableLastRow = table.Rows[table.Rows.Count - 1];
-                    gridTableLastRow.Delete();
 
                     // prikaz rednog broja zadnjeg elementa u tablici (>broj redova u tablici)
                     recnum_control.Text = System.Convert.ToString(SearchGrid.RowCount);

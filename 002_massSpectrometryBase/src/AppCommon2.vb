@@ -232,6 +232,7 @@ Public Class AppCommon2
         textWriter.Formatting = Formatting.Indented
 
         Try
+            serializer.Serialize(textWriter, anObject)
             theFS.Close()
         Catch oneException As Exception
 
