@@ -122,12 +122,11 @@ Public Class PILoutUtil
                 ' The last point forces a record whose window ends past it, so the lookup below
                 ' finds a window for every X.
                 If (aSigIndex = aSigListLength) Then
-                    aMeasuredDataPointSeparation = -10
                     endX = aX + 5
                 End If
                 ' A window whose smallest spacing exceeds 50 is too sparse to measure, so it is
-                ' widened by another 100 instead of being recorded.
-                If (aMeasuredDataPointSeparation > HalfMinSeparation) Then
+                ' widened by another 100 instead of being recorded; the last one is recorded.
+                If (aMeasuredDataPointSeparation > HalfMinSeparation) AndAlso (aSigIndex <> aSigListLength) Then
                     endX = endX + probableMax
                 Else
                     Dim aStruct As datapointSeparationInfoStructure
