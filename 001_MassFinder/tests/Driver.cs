@@ -32,10 +32,10 @@ static class Driver
     public static Form1 Loaded()
     {
         Form1 form = Start();
-        Open(Csv("ref.csv", "mass;C1;C2;C3", "800;GM3;d18:1/16:0;", "800.0816;GM3;d18:1/16:0;Fuc",
-            "801;GM3;d18:1/17:0;", "801.001;GM3;d18:1/18:0;", "900;GM1;d18:1/18:0;"),
+        Open(Csv("ref.csv", "mass;C1;C2;C3", "800.1;GM3;d18:1/16:0;", "800.1816;GM3;d18:1/16:0;Fuc",
+            "801.1;GM3;d18:1/17:0;", "801.101;GM3;d18:1/18:0;", "900;GM1;d18:1/18:0;"),
             Get<ToolStripMenuItem>(form, "loadDatabaseToolStripMenuItem").PerformClick);
-        Open(Csv("list.csv", "mass", "800.5", "879", "900"), Get<Button>(form, "button1").PerformClick);
+        Open(Csv("list.csv", "mass", "800.6", "879", "900"), Get<Button>(form, "button1").PerformClick);
         return form;
     }
 

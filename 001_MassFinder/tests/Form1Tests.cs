@@ -24,7 +24,7 @@ public class Form1Tests
     {
         using (Form1 form = Loaded())
         {
-            Assert.Equal(new[] { "800", "800.0816", "801", "801.001", "900" }, Column(Query("SELECT mass FROM masses ORDER BY mass")));
+            Assert.Equal(new[] { "800.1", "800.1816", "801.1", "801.101", "900" }, Column(Query("SELECT mass FROM masses ORDER BY mass")));
             Assert.Equal(new[] { "", "Fuc" }, Column(Query("SELECT DISTINCT C3 FROM masses ORDER BY C3")));
         }
     }
@@ -34,7 +34,7 @@ public class Form1Tests
     {
         using (Form1 form = Loaded())
         {
-            Assert.Equal(new[] { "800.5", "879", "900" }, Column(Query("SELECT mass FROM wanted")));
+            Assert.Equal(new[] { "800.6", "879", "900" }, Column(Query("SELECT mass FROM wanted")));
             Assert.Equal(3, Get<DataGridView>(form, "SearchGrid").RowCount);
             Assert.Equal(3, Get<DataGridView>(form, "nomassGridView2").RowCount);
             Assert.Equal("3", Get<TextBox>(form, "searchcount").Text);
@@ -59,9 +59,11 @@ public class Form1Tests
     {
         using (Form1 form = Searched())
         {
-            Assert.Equal(new[] { "800.5|800|0.5", "800.5|800.0816|0.418", "800.5|801|0.5", "900|900|0" },
+            Assert.Equal(new[] { "800.6|800.1|0.5", "800.6|800.1816|0.418", "800.6|801.1|0.5", "900|900|0" },
                 Query("SELECT wantedmass, mass, diff FROM results ORDER BY mass").Rows.Cast<System.Data.DataRow>()
                     .Select(r => string.Join("|", r.ItemArray)).ToArray());
+            // 800.6 is stored as given: single precision would hold 800.59997 and lose 801.1
+            Assert.Equal(3, Query("SELECT mass FROM results WHERE wantedmass = 800.6").Rows.Count);
             Assert.Equal(4, Get<DataGridView>(form, "ResultGrid").RowCount);
             Assert.Equal("4", Get<TextBox>(form, "numBox").Text);
             Assert.Equal(new[] { "879" }, Column(Query("SELECT wantedmass FROM noresults")));
@@ -88,7 +90,7 @@ public class Form1Tests
             CheckedListBox excludes = Get<CheckedListBox>(form, "excludelist");
             excludes.SetItemChecked(excludes.Items.IndexOf("Fuc"), false);
             Get<Button>(form, "searchbutton").PerformClick();
-            Assert.Equal(new[] { "800", "801", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
+            Assert.Equal(new[] { "800.1", "801.1", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
             Assert.Equal(3, Get<DataGridView>(form, "ResultGrid").RowCount);
         }
     }
@@ -101,7 +103,7 @@ public class Form1Tests
             CheckedListBox ceramides = Get<CheckedListBox>(form, "ceramList");
             ceramides.SetItemChecked(ceramides.Items.IndexOf("/17:"), false);
             Get<Button>(form, "searchbutton").PerformClick();
-            Assert.Equal(new[] { "800", "800.0816", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
+            Assert.Equal(new[] { "800.1", "800.1816", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
             Assert.Equal("3", Get<TextBox>(form, "numBox").Text);
         }
     }
@@ -131,7 +133,7 @@ public class Form1Tests
         using (Form1 form = Loaded())
         {
             Get<TabControl>(form, "masstab").SelectedIndex = 2;
-            Get<TextBox>(form, "massBox1").Text = "800.5";
+            Get<TextBox>(form, "massBox1").Text = "800.6";
             Get<Button>(form, "button4").PerformClick();
             DataGridView grid = Get<DataGridView>(form, "firstGridView");
             Assert.Equal(new[] { "0.5", "0.418", "0.5" }, grid.Rows.Cast<DataGridViewRow>().Select(r => r.Cells[2].Value.ToString()).ToArray());
