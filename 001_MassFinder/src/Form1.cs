@@ -189,6 +189,7 @@ namespace MassFinder
 
                     outgrid.DataSource = tbl;
                 }
+                cnn.Close();
             }
         }
 
@@ -232,8 +233,10 @@ namespace MassFinder
             {
                 if (excludelist.GetItemCheckState(i).ToString() != "Checked")
                 {
-                    oddlist.Add(excludelist.Items[i].ToString());
-                    listBox.Items.Add(excludelist.Items[i].ToString());
+                    // The entry shown as "Globo" is matched in the C columns as the text "Gb".
+                    string term = excludelist.Items[i].ToString() == "Globo" ? "Gb" : excludelist.Items[i].ToString();
+                    oddlist.Add(term);
+                    listBox.Items.Add(term);
                 }
             }
 
@@ -610,8 +613,7 @@ namespace MassFinder
                 if (excludelist.GetItemCheckState(i).ToString() != "Checked")
                 {
                     // The entry shown as "Globo" is matched in the C columns as the text "Gb". The
-                    // other entries are matched by their label as shown. Find passes "Globo"
-                    // unchanged.
+                    // other entries are matched by their label as shown, as in Find.
                     if (excludelist.Items[i].ToString() == "Globo")
                     {
                         oddlist.Add("Gb");
@@ -1115,15 +1117,14 @@ namespace MassFinder
                     resultgrid_ref.DataSource = table;
 
                     // prikaz rednog broja zadnjeg elementa u tablici (>broj redova u tablici)
-                    recnum_control.Text = System.Convert.ToString(SearchGrid.RowCount);
+                    recnum_control.Text = System.Convert.ToString(resultgrid_ref.RowCount);
 
                     // text for reports
                     rtbtxt = System.Convert.ToString(DateTime.Now) + " - DB import completed - " + System.Convert.ToString(counter) + " lines read from file " +
                         Path.GetFileName(filename) + " and converted to database" + "\n";
-                    reporttext.AppendText(rtbtxt);
-                    // point is taken after the append here, so the selection starts at the end of
-                    // the text and the brown colour does not cover the appended line.
+                    // point is taken before the append, so the brown colour covers the appended line.
                     point = reporttext.TextLength;
+                    reporttext.AppendText(rtbtxt);
                     reporttext.SelectionStart = point;
                     reporttext.SelectionLength = rtbtxt.Length;
                     reporttext.SelectionColor = Color.Brown;
@@ -1142,8 +1143,8 @@ namespace MassFinder
             else
             {
                 rtbtxt = System.Convert.ToString(DateTime.Now) + " - DB import FAILED for file " + Path.GetFileName(filename) + " no connection to database\n";
-                reporttext.AppendText(rtbtxt);
                 point = reporttext.TextLength;
+                reporttext.AppendText(rtbtxt);
                 reporttext.SelectionStart = point;
                 reporttext.SelectionLength = rtbtxt.Length;
                 reporttext.SelectionColor = Color.Red;
@@ -1357,6 +1358,7 @@ namespace MassFinder
                     }
                     else
                     {
+                        cnn.Close();
                         return;
                     }
 
@@ -1603,6 +1605,7 @@ namespace MassFinder
                     numBox.Text = System.Convert.ToString(ResultGrid.RowCount);
                 }
             }
+            cnn.Close();
 
 
 
@@ -1893,6 +1896,7 @@ namespace MassFinder
                 grid3Adapter2.SelectCommand = grid3Cmd2;
                 DataTable gridData12 = new DataTable();
                 grid3Adapter2.Fill(gridData12);
+                cnn.Close();
 
                 // display unmatched ions in separate tab
                 nomassGrid2.DataSource = gridData12;

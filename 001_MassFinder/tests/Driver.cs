@@ -33,7 +33,7 @@ static class Driver
     {
         Form1 form = Start();
         Open(Csv("ref.csv", "mass;C1;C2;C3", "800.1;GM3;d18:1/16:0;", "800.1816;GM3;d18:1/16:0;Fuc",
-            "801.1;GM3;d18:1/17:0;", "801.101;GM3;d18:1/18:0;", "900;GM1;d18:1/18:0;"),
+            "801.1;Gb3;d18:1/17:0;", "801.101;GM3;d18:1/18:0;", "900;GM1;d18:1/18:0;"),
             Get<ToolStripMenuItem>(form, "loadDatabaseToolStripMenuItem").PerformClick);
         Open(Csv("list.csv", "mass", "800.6", "879", "900"), Get<Button>(form, "button1").PerformClick);
         return form;

@@ -92,6 +92,10 @@ public class Form1Tests
             Get<Button>(form, "searchbutton").PerformClick();
             Assert.Equal(new[] { "800.1", "801.1", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
             Assert.Equal(3, Get<DataGridView>(form, "ResultGrid").RowCount);
+            // "Globo" is matched as Gb, as in the individual search
+            excludes.SetItemChecked(excludes.Items.IndexOf("Globo"), false);
+            Get<Button>(form, "searchbutton").PerformClick();
+            Assert.Equal(new[] { "800.1", "900" }, Column(Query("SELECT mass FROM results ORDER BY mass")));
         }
     }
 
