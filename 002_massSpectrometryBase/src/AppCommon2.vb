@@ -207,6 +207,7 @@ Public Class AppCommon2
             theFormatter.Serialize(theFS, anObject)
             theFS.Close()
         Catch oneException As Exception
+            theFS.Close()
 
             Dim optionsSaveErrorMsg As String
             Dim errorInfoStr As String
@@ -235,6 +236,7 @@ Public Class AppCommon2
             serializer.Serialize(textWriter, anObject)
             theFS.Close()
         Catch oneException As Exception
+            theFS.Close()
 
             Dim optionsSaveErrorMsg As String
             Dim errorInfoStr As String
@@ -267,8 +269,11 @@ Public Class AppCommon2
             Dim theSC As New StreamingContext(StreamingContextStates.File)
             Dim theFormatter As System.Runtime.Serialization.IFormatter = New SoapFormatter(Nothing, theSC)
 
-            toReturn = theFormatter.Deserialize(theFS)
-            theFS.Close()
+            Try
+                toReturn = theFormatter.Deserialize(theFS)
+            Finally
+                theFS.Close()
+            End Try
         Else
             PIL_PersistObject(aFileName, aDefault)
         End If
@@ -504,7 +509,7 @@ Public Class AppCommon2
             Loop
 
             p1 -= 1
-            Do While (anInCommandStr(positionStartDelimiter) = """") Or (anInCommandStr(positionStartDelimiter) = " ") Or (anInCommandStr(positionStartDelimiter) = ControlChars.Tab)
+            Do While (positionStartDelimiter < p2) AndAlso ((anInCommandStr(positionStartDelimiter) = """") Or (anInCommandStr(positionStartDelimiter) = " ") Or (anInCommandStr(positionStartDelimiter) = ControlChars.Tab))
                 positionStartDelimiter += 1
             Loop
             Do While (anInCommandStr(p1) = """") Or (anInCommandStr(p1) = " ") Or (anInCommandStr(p1) = ControlChars.Tab)
@@ -536,11 +541,11 @@ Public Class AppCommon2
 
         ssb.Append(isoTime_DateOnly(dNowObject))
         ssb.Append("T")
-        ssb.Append(Now.Hour.ToString("00"))
+        ssb.Append(dNowObject.Hour.ToString("00"))
         ssb.Append(":")
-        ssb.Append(Now.Minute.ToString("00"))
+        ssb.Append(dNowObject.Minute.ToString("00"))
         ssb.Append(":")
-        ssb.Append(Now.Second.ToString("00"))
+        ssb.Append(dNowObject.Second.ToString("00"))
 
         Return ssb.ToString
     End Function

@@ -33,7 +33,7 @@ Public Class MassSpectrometryBaseTests
 
     <Fact>
     Public Sub EmbeddedTagsAreExtractedAndWritten()
-        Dim tags As List(Of taggingStruct) = tagging.extractTags("Protein X MTAGS: u,THO2,. rest")
+        Dim tags As List(Of taggingStruct) = tagging.extractTags("Protein X MTAGS: u,THO2,. rest, more")
         Assert.Equal(New String() {"u", "THO2"}, tags.Select(Function(t) t.tag2).ToArray())
         Dim scratch As New StringBuilder
         Assert.Equal("MTAGS: u,THO2,.", tagging.outputTags(tags, scratch))

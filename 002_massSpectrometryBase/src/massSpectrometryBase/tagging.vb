@@ -24,10 +24,10 @@ Public Class tagging
             aCommaPos = aTagPos
             ' Only text ended by a comma becomes a tag. outputTags writes a comma after every tag,
             ' so "MTAGS: A,B,." reads back as A and B. The loop stops when no further comma is
-            ' found.
+            ' found before the period.
             Do While (aCommaPos <= aSentinelPos) AndAlso (aCommaPos >= 0)
                 aCommaPos = anInEmbeddedTags.IndexOf(",", aTagPos)
-                If (aCommaPos >= 0) Then
+                If (aCommaPos >= 0) AndAlso (aCommaPos < aSentinelPos) Then
                     tCommaPos = aCommaPos - aTagPos
                     Dim anExtractedTag As String = anInEmbeddedTags.Substring(aTagPos, tCommaPos)
                     Dim aTagValue As New taggingStruct
