@@ -86,15 +86,10 @@ namespace MassFinder
             cnn.Open();          
             {
                 // search query
-                DataTable table = new DataTable();
                 SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass, mass, diff, C1, C2, C3,  C4, C5, c6, C7, C8, C9, C10 FROM " + savetable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit, cnn);
                 SqlCeDataAdapter adapter = new SqlCeDataAdapter();
                 adapter.SelectCommand = queryCommand;
 
-                SqlCeCommand cmd = new SqlCeCommand();
-                SqlCeCommand cmd2 = new SqlCeCommand();
-                cmd.Connection = cnn;
-                adapter.SelectCommand = queryCommand;
                 DataTable tempTbl = new DataTable();
                 adapter.Fill(tempTbl);
 
@@ -120,7 +115,7 @@ namespace MassFinder
                     sb.Append(Environment.NewLine);
                 }
                 {
-                    string strFilPath = "results.csv"; ;
+                    string strFilPath = "results.csv";
                     saveD.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*";
                     saveD.FileName = "*.csv";
                     saveD.InitialDirectory = Directory.GetCurrentDirectory();
@@ -147,8 +142,6 @@ namespace MassFinder
         /// </summary>
         public void FilterResults(CheckBox filterbox, DataGridView inputgrid, DataGridView outgrid, string output_table, TextBox tolerance_box)
         {
-            int rowctr = inputgrid.RowCount;
-            string sendmass = inputgrid.SelectedCells[0].Value.ToString();
             double selectMass, individualTolerance, minusLimit, plusLimit;
 
             individualTolerance = System.Convert.ToDouble(tolerance_box.Text);
@@ -223,7 +216,6 @@ namespace MassFinder
             string teston9 = "";
             string teston10 = "";
             List<string> oddlist = new List<string>();
-            oddlist.Clear();
 
             listBox.Items.Clear();
             // An unchecked entry in excludelist is an exclusion. Form1_Load checks every entry, so
@@ -240,20 +232,6 @@ namespace MassFinder
                 }
             }
 
-            string concatenated = "";
-            for (int i = 0; i < listBox.Items.Count; i++)
-            {
-                concatenated = concatenated + "'" + listBox.Items[i].ToString() + "', ";
-            }
-
-
-            // The guard keeps Remove from running on an empty string, where a start of -2 would
-            // throw. Example: Fuc and KDN give "'Fuc', 'KDN', ", which becomes "'Fuc', 'KDN'".
-            if (oddlist.Count != 0)
-            {
-                concatenated = concatenated.Remove(concatenated.Length - 2, 2);
-            }
-
             // The connection string and log.txt are relative paths. The current directory is reset
             // to the executable's folder because the file dialogs can move it.
             Directory.SetCurrentDirectory(Directory.GetParent(System.Windows.Forms.Application.ExecutablePath).FullName);
@@ -263,7 +241,6 @@ namespace MassFinder
             cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
-            SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass, mass, C1, C2, C3, C4, C5 from " + masstable, cnn);
             DataTable table = new DataTable();
             SqlCeDataAdapter adapter = new SqlCeDataAdapter();
 
@@ -601,7 +578,6 @@ namespace MassFinder
             string teston9 = "";
             string teston10 = "";
             List<string> oddlist = new List<string>();
-            oddlist.Clear();
 
             listBox.Items.Clear();
             // list1 is cleared here, so after an individual search it holds only this search's ten
@@ -626,16 +602,6 @@ namespace MassFinder
                     }
                 }
             }
-            string concatenated = "";
-            for (int i = 0; i < listBox.Items.Count; i++)
-            {
-                concatenated = concatenated + "'" + listBox.Items[i].ToString() + "', ";
-            }
-
-            if (oddlist.Count != 0)
-            {
-                concatenated = concatenated.Remove(concatenated.Length - 2, 2);
-            }
 
             Directory.SetCurrentDirectory(Directory.GetParent(System.Windows.Forms.Application.ExecutablePath).FullName);
 
@@ -644,7 +610,6 @@ namespace MassFinder
             cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
-            SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass, mass, diff, C1, C2, C3, C4, C5 from " + masstable, cnn);
             DataTable table = new DataTable();
             SqlCeDataAdapter adapter = new SqlCeDataAdapter();
 
@@ -937,10 +902,6 @@ namespace MassFinder
         // file dialogue paths
         private string DialogPath = Directory.GetCurrentDirectory();
 
-        private System.Data.DataTable noTable = new System.Data.DataTable();
-        private System.Data.DataTable dTable = new System.Data.DataTable();
-        private System.Data.DataTable data = new System.Data.DataTable();
-
         /// <summary>
         /// Replaces the contents of tablename with the rows of a semicolon-separated file and shows
         /// the mass column in resultgrid_ref. Each kept line becomes one row with its mass and C1
@@ -954,9 +915,6 @@ namespace MassFinder
             SqlCeConnection cnn = null;
             cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
-
-            SqlCeCommand queryCommand = new SqlCeCommand();
-            queryCommand.Connection = cnn;
 
             // command for select clause
             SqlCeDataAdapter adapter = new SqlCeDataAdapter();
@@ -1005,12 +963,11 @@ namespace MassFinder
                         // holds. The added slots are null. Example: "810.68;GM1" splits into 2
                         // fields, and slots 2 to 149 become null.
                         Array.Resize(ref strrowdata, dlstrrowdata);
-                        double z;
 
                         // A line whose first field is not a number in the current culture, such as
                         // a header or a blank line, is skipped without logging. It still advances
                         // counter.
-                        if (double.TryParse(strrowdata[0], out z))
+                        if (double.TryParse(strrowdata[0], out _))
                         {
                             try
                             {
@@ -1018,7 +975,7 @@ namespace MassFinder
                                 cmd.CommandText = "INSERT INTO " + tablename + "(massid, mass, C1, C2, C3,  C4, C5, C6,C7, C8, C9, C10 ) " +
                                     "VALUES (@massid, @mass, @c1, @c2, @c3, @c4, @c5, @c6, @c7, @c8, @c9, @c10)";
                                 cmd.Parameters.Clear();
-                                cmd.Parameters.Add("@massid", SqlDbType.Int).Value = System.Convert.ToInt32(counter);
+                                cmd.Parameters.Add("@massid", SqlDbType.Int).Value = counter;
                                 cmd.Parameters.Add("@mass", SqlDbType.Float).Value = double.Parse(strrowdata[0]);
                                 for (int col = 1; col <= 10; col++)
                                 {
@@ -1069,7 +1026,6 @@ namespace MassFinder
                     {
                         // importiraj referentne mase u tablicu wanted_compare
 
-                        SqlCeCommand insCMD = new SqlCeCommand();
                         deleteCMD.Connection = cnn;
                         // wanted_compare is emptied first, so it reflects only the file just
                         // imported.
@@ -1081,8 +1037,6 @@ namespace MassFinder
 
                         SqlCeDataAdapter adapter3 = new SqlCeDataAdapter();
                         adapter3.SelectCommand = cmd3;
-
-                        DataTable table4 = new DataTable();
 
                         // Copies each wanted row whose Mass equals another wanted Mass plus 21.
                         // Equality is exact, with no tolerance. Example: if wanted holds 800.5 and
@@ -1209,9 +1163,6 @@ namespace MassFinder
             cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
-            SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass, MassID, mass, Tolerance, C1, C2, C3, C4, C5, C6, C7, C8, C9, C10 from masses", cnn);
-            SqlCeDataAdapter adapter = new SqlCeDataAdapter();
-
             SqlCeCommand cmd = new SqlCeCommand();
             cmd.Connection = cnn;
 
@@ -1301,15 +1252,8 @@ namespace MassFinder
                 cnn.Open();
 
                 //send mass does not apply for this results
-                DataTable table = new DataTable();
-
                 SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass FROM " + savetable, cnn);
                 SqlCeDataAdapter adapter = new SqlCeDataAdapter();
-                adapter.SelectCommand = queryCommand;
-
-                SqlCeCommand cmd = new SqlCeCommand();
-                SqlCeCommand cmd2 = new SqlCeCommand();
-                cmd.Connection = cnn;
                 adapter.SelectCommand = queryCommand;
 
                 DataTable tempTbl = new DataTable();
@@ -1385,15 +1329,8 @@ namespace MassFinder
                 cnn.Open();
 
                 //send mass does not apply for this results
-                DataTable table = new DataTable();
-
                 SqlCeCommand queryCommand = new SqlCeCommand("SELECT wantedmass, mass, diff, C1, C2, C3,  C4, C5, c6, C7, C8, C9, C10 from " + savetable, cnn);
                 SqlCeDataAdapter adapter = new SqlCeDataAdapter();
-                adapter.SelectCommand = queryCommand;
-
-                SqlCeCommand cmd = new SqlCeCommand();
-                SqlCeCommand cmd2 = new SqlCeCommand();
-                cmd.Connection = cnn;
                 adapter.SelectCommand = queryCommand;
 
                 DataTable tempTbl = new DataTable();
@@ -1421,7 +1358,7 @@ namespace MassFinder
                 }
 
                 {
-                    string strFilPath = "results.csv"; ;
+                    string strFilPath = "results.csv";
                     saveD.Filter = "CSV files (*.csv)|*.csv|All files (*.*)|*.*";
                     // The dialog opens with results.csv as the proposed name in DialogPath, the
                     // folder of the last loaded search list.
@@ -1496,9 +1433,6 @@ namespace MassFinder
         /// </summary>
         public void CeramQuery()
         {
-            List<string> oddlist = new List<string>();
-            oddlist.Clear();
-
             listBox.Items.Clear();
             // An unchecked entry is a removal, as in excludelist. All entries are checked at load,
             // so by default nothing is removed.
@@ -1506,7 +1440,6 @@ namespace MassFinder
             {
                 if (ceramList.GetItemCheckState(i).ToString() != "Checked")
                 {
-                    oddlist.Add(excludelist.Items[i].ToString());
                     listBox.Items.Add(ceramList.Items[i].ToString());
                 }
             }
@@ -1589,17 +1522,15 @@ namespace MassFinder
                 queryCommand.ExecuteNonQuery();
 
                 adapter.Fill(table);
-                // Tab indices follow the order the designer adds the pages: 0 is Search, 1 is
-                // Unmatched ions and 2 is Individual search. Any other tab leaves both grids
-                // unchanged.
-                if (masstab.SelectedIndex == 2)
+                // Any tab but Individual search and Search leaves both grids unchanged.
+                if (masstab.SelectedTab == inditab)
                 {
                     firstGridView.DataSource = table;
                     // AllowUserToAddRows is false on both grids, so RowCount equals the number of
                     // data rows.
                     individualnumbox.Text = System.Convert.ToString(firstGridView.RowCount);
                 }
-                if (masstab.SelectedIndex == 0)
+                if (masstab.SelectedTab == grouptab)
                 {
                     ResultGrid.DataSource = table;
                     numBox.Text = System.Convert.ToString(ResultGrid.RowCount);
@@ -1933,7 +1864,7 @@ namespace MassFinder
             // display for unmatched ions
             if (NoMassGridView.RowCount != 0)
             {
-                notfoundlabel.Text = System.Convert.ToString(("Number of unmatched ions: " + NoMassGridView.RowCount));
+                notfoundlabel.Text = "Number of unmatched ions: " + NoMassGridView.RowCount;
             }
             else
             {
