@@ -29,12 +29,11 @@ namespace MassFinder
 
         public void CleanUp()
         {
-            // connection to database
-            SqlCeConnection cnn = null;
             // Empties masses, second_masses, results, wanted, noresults, second_results and
             // second_noresults. The tables themselves stay. excludes and wanted_compare are not
             // touched.
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");           
+            // connection to database
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");           
             cnn.Open();
 
             SqlCeCommand cmd = new SqlCeCommand();
@@ -81,8 +80,7 @@ namespace MassFinder
             }
 
             // connection to database
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();          
             {
                 // search query
@@ -152,8 +150,7 @@ namespace MassFinder
                 plusLimit = selectMass + individualTolerance;
 
                 // connection to database
-                SqlCeConnection cnn = null;
-                cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+                SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
                 cnn.Open();
 
                 //filter command
@@ -237,8 +234,7 @@ namespace MassFinder
             Directory.SetCurrentDirectory(Directory.GetParent(System.Windows.Forms.Application.ExecutablePath).FullName);
 
             // connection to database
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             DataTable table = new DataTable();
@@ -606,8 +602,7 @@ namespace MassFinder
             Directory.SetCurrentDirectory(Directory.GetParent(System.Windows.Forms.Application.ExecutablePath).FullName);
 
             // connection to database mass_baza.sdf
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             DataTable table = new DataTable();
@@ -912,8 +907,7 @@ namespace MassFinder
         {
             Directory.SetCurrentDirectory(Directory.GetParent(System.Windows.Forms.Application.ExecutablePath).FullName);
 
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             // command for select clause
@@ -1119,8 +1113,7 @@ namespace MassFinder
             IsReference = false;
 
             // database query for FOUND masses
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             SqlCeCommand cmd2 = new SqlCeCommand();
@@ -1159,8 +1152,7 @@ namespace MassFinder
 
         private void button2_Click(object sender, EventArgs e)
         {
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             SqlCeCommand cmd = new SqlCeCommand();
@@ -1247,8 +1239,7 @@ namespace MassFinder
 
             // connection to database mass_baza.sdf
             {
-                SqlCeConnection cnn = null;
-                cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+                SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
                 cnn.Open();
 
                 //send mass does not apply for this results
@@ -1324,8 +1315,7 @@ namespace MassFinder
 
             // connection to database mass_baza.sdf
             {
-                SqlCeConnection cnn = null;
-                cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+                SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
                 cnn.Open();
 
                 //send mass does not apply for this results
@@ -1445,8 +1435,7 @@ namespace MassFinder
             }
 
             // database connection
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             SqlCeCommand cmd = new SqlCeCommand();
@@ -1920,8 +1909,7 @@ namespace MassFinder
         private void button2_Click_1(object sender, EventArgs e)
         {
             // connection to database
-            SqlCeConnection cnn = null;
-            cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
+            SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
             cnn.Open();
 
             // show results in resultgrid
