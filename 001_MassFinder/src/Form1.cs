@@ -202,21 +202,21 @@ namespace MassFinder
             double searchMass, searchTolerance, minusLimit, plusLimit;
             int gridRowCount = grid_ref.RowCount;
 
-            string teston = "";
-            string teston2 = "";
-            string teston3 = "";
-            string teston4 = "";
-            string teston5 = "";
-            string teston6 = "";
-            string teston7 = "";
-            string teston8 = "";
-            string teston9 = "";
-            string teston10 = "";
-            List<string> oddlist = new List<string>();
+            string term1 = "";
+            string term2 = "";
+            string term3 = "";
+            string term4 = "";
+            string term5 = "";
+            string term6 = "";
+            string term7 = "";
+            string term8 = "";
+            string term9 = "";
+            string term10 = "";
+            List<string> excludeTerms = new List<string>();
 
             listBox.Items.Clear();
             // An unchecked entry in excludelist is an exclusion. Form1_Load checks every entry, so
-            // by default nothing is excluded. oddlist and listBox are filled in step, and the
+            // by default nothing is excluded. excludeTerms and listBox are filled in step, and the
             // queries read the terms from listBox, so their order must match.
             for (int i = 0; i < excludelist.Items.Count; i++)
             {
@@ -224,7 +224,7 @@ namespace MassFinder
                 {
                     // The entry shown as "Globo" is matched in the C columns as the text "Gb".
                     string term = excludelist.Items[i].ToString() == "Globo" ? "Gb" : excludelist.Items[i].ToString();
-                    oddlist.Add(term);
+                    excludeTerms.Add(term);
                     listBox.Items.Add(term);
                 }
             }
@@ -275,21 +275,21 @@ namespace MassFinder
                 // any chosen term. C4 and later columns are not tested. The ten branches match the
                 // ten entries of excludelist, so adding an entry there needs an eleventh branch
                 // and an @string11.
-                if (oddlist.Count != 0)
+                if (excludeTerms.Count != 0)
                 {
-                    if (oddlist.Count == 1)
+                    if (excludeTerms.Count == 1)
                     {
-                        teston = listBox.Items[0].ToString();
+                        term1 = listBox.Items[0].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                              " AND C1 NOT LIKE @string1 "+
                              " AND C2 NOT LIKE @string1 " +
                              " AND C3 NOT LIKE @string1 ";
                     }
-                    if (oddlist.Count == 2)
+                    if (excludeTerms.Count == 2)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 " +
@@ -297,11 +297,11 @@ namespace MassFinder
                              " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 ";
                     }
 
-                    if (oddlist.Count == 3)
+                    if (excludeTerms.Count == 3)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 " +
@@ -310,12 +310,12 @@ namespace MassFinder
                     }
 
 
-                    if (oddlist.Count == 4)
+                    if (excludeTerms.Count == 4)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 " +
@@ -324,13 +324,13 @@ namespace MassFinder
 
                     }
 
-                    if (oddlist.Count == 5)
+                    if (excludeTerms.Count == 5)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 " +
@@ -338,14 +338,14 @@ namespace MassFinder
                              " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 " ;
                     }
 
-                    if (oddlist.Count == 6)
+                    if (excludeTerms.Count == 6)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
-                        teston6 = listBox.Items[5].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
+                        term6 = listBox.Items[5].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 " +
@@ -353,15 +353,15 @@ namespace MassFinder
                           " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6";
                     }
 
-                    if (oddlist.Count == 7)
+                    if (excludeTerms.Count == 7)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
-                        teston6 = listBox.Items[5].ToString();
-                        teston7 = listBox.Items[6].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
+                        term6 = listBox.Items[5].ToString();
+                        term7 = listBox.Items[6].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 " +
@@ -369,16 +369,16 @@ namespace MassFinder
                           " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7";
                     }
 
-                    if (oddlist.Count == 8)
+                    if (excludeTerms.Count == 8)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
-                        teston6 = listBox.Items[5].ToString();
-                        teston7 = listBox.Items[6].ToString();
-                        teston8 = listBox.Items[7].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
+                        term6 = listBox.Items[5].ToString();
+                        term7 = listBox.Items[6].ToString();
+                        term8 = listBox.Items[7].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8 " +
@@ -386,17 +386,17 @@ namespace MassFinder
                           " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7 and C3 NOT LIKE @string8";
                     }
 
-                    if (oddlist.Count == 9)
+                    if (excludeTerms.Count == 9)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
-                        teston6 = listBox.Items[5].ToString();
-                        teston7 = listBox.Items[6].ToString();
-                        teston8 = listBox.Items[7].ToString();
-                        teston9 = listBox.Items[8].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
+                        term6 = listBox.Items[5].ToString();
+                        term7 = listBox.Items[6].ToString();
+                        term8 = listBox.Items[7].ToString();
+                        term9 = listBox.Items[8].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8  and C1 NOT LIKE @string9" +
@@ -404,18 +404,18 @@ namespace MassFinder
                           " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7 and C3 NOT LIKE @string8  and C3 NOT LIKE @string9";
                     }
 
-                    if (oddlist.Count == 10)
+                    if (excludeTerms.Count == 10)
                     {
-                        teston = listBox.Items[0].ToString();
-                        teston2 = listBox.Items[1].ToString();
-                        teston3 = listBox.Items[2].ToString();
-                        teston4 = listBox.Items[3].ToString();
-                        teston5 = listBox.Items[4].ToString();
-                        teston6 = listBox.Items[5].ToString();
-                        teston7 = listBox.Items[6].ToString();
-                        teston8 = listBox.Items[7].ToString();
-                        teston9 = listBox.Items[8].ToString();
-                        teston10 = listBox.Items[9].ToString();
+                        term1 = listBox.Items[0].ToString();
+                        term2 = listBox.Items[1].ToString();
+                        term3 = listBox.Items[2].ToString();
+                        term4 = listBox.Items[3].ToString();
+                        term5 = listBox.Items[4].ToString();
+                        term6 = listBox.Items[5].ToString();
+                        term7 = listBox.Items[6].ToString();
+                        term8 = listBox.Items[7].ToString();
+                        term9 = listBox.Items[8].ToString();
+                        term10 = listBox.Items[9].ToString();
                         query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                         "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8  and C1 NOT LIKE @string9 and C1 NOT LIKE @string10 " +
@@ -442,36 +442,36 @@ namespace MassFinder
                 // All ten pattern parameters are added whatever the number of exclusions. A term
                 // that was never set gives "%%". In the no-exclusion branch the SQL names none of
                 // them.
-                query.Parameters.Add("@string1", SqlDbType.NVarChar).Value = "%" + teston + "%";
+                query.Parameters.Add("@string1", SqlDbType.NVarChar).Value = "%" + term1 + "%";
                 // list1 is a hidden list that records every pattern sent, ten per list mass. It is
                 // not cleared here, so it keeps growing across searches until FindOne clears it.
                 list1.Items.Add(query.Parameters[2].Value.ToString());
 
-                query.Parameters.Add("@string2", SqlDbType.NVarChar).Value = "%" + teston2 + "%";
+                query.Parameters.Add("@string2", SqlDbType.NVarChar).Value = "%" + term2 + "%";
                 list1.Items.Add(query.Parameters[3].Value.ToString());
 
-                query.Parameters.Add("@string3", SqlDbType.NVarChar).Value = "%" + teston3 + "%";
+                query.Parameters.Add("@string3", SqlDbType.NVarChar).Value = "%" + term3 + "%";
                 list1.Items.Add(query.Parameters[4].Value.ToString());
 
-                query.Parameters.Add("@string4", SqlDbType.NVarChar).Value = "%" + teston4 + "%";
+                query.Parameters.Add("@string4", SqlDbType.NVarChar).Value = "%" + term4 + "%";
                 list1.Items.Add(query.Parameters[5].Value.ToString());
 
-                query.Parameters.Add("@string5", SqlDbType.NVarChar).Value = "%" + teston5 + "%";
+                query.Parameters.Add("@string5", SqlDbType.NVarChar).Value = "%" + term5 + "%";
                 list1.Items.Add(query.Parameters[6].Value.ToString());
 
-                query.Parameters.Add("@string6", SqlDbType.NVarChar).Value = "%" + teston6 + "%";
+                query.Parameters.Add("@string6", SqlDbType.NVarChar).Value = "%" + term6 + "%";
                 list1.Items.Add(query.Parameters[7].Value.ToString());
 
-                query.Parameters.Add("@string7", SqlDbType.NVarChar).Value = "%" + teston7 + "%";
+                query.Parameters.Add("@string7", SqlDbType.NVarChar).Value = "%" + term7 + "%";
                 list1.Items.Add(query.Parameters[8].Value.ToString());
 
-                query.Parameters.Add("@string8", SqlDbType.NVarChar).Value = "%" + teston8 + "%";
+                query.Parameters.Add("@string8", SqlDbType.NVarChar).Value = "%" + term8 + "%";
                 list1.Items.Add(query.Parameters[9].Value.ToString());
 
-                query.Parameters.Add("@string9", SqlDbType.NVarChar).Value = "%" + teston9 + "%";
+                query.Parameters.Add("@string9", SqlDbType.NVarChar).Value = "%" + term9 + "%";
                 list1.Items.Add(query.Parameters[10].Value.ToString());
 
-                query.Parameters.Add("@string10", SqlDbType.NVarChar).Value = "%" + teston10 + "%";
+                query.Parameters.Add("@string10", SqlDbType.NVarChar).Value = "%" + term10 + "%";
                 list1.Items.Add(query.Parameters[11].Value.ToString());
 
                 query.ExecuteNonQuery();
@@ -563,17 +563,17 @@ namespace MassFinder
             reporttext.SaveFile("log.txt");
 
             double searchMass, searchTolerance, minusLimit, plusLimit;
-            string teston = "";
-            string teston2 = "";
-            string teston3 = "";
-            string teston4 = "";
-            string teston5 = "";
-            string teston6 = "";
-            string teston7 = "";
-            string teston8 = "";
-            string teston9 = "";
-            string teston10 = "";
-            List<string> oddlist = new List<string>();
+            string term1 = "";
+            string term2 = "";
+            string term3 = "";
+            string term4 = "";
+            string term5 = "";
+            string term6 = "";
+            string term7 = "";
+            string term8 = "";
+            string term9 = "";
+            string term10 = "";
+            List<string> excludeTerms = new List<string>();
 
             listBox.Items.Clear();
             // list1 is cleared here, so after an individual search it holds only this search's ten
@@ -588,12 +588,12 @@ namespace MassFinder
                     // other entries are matched by their label as shown, as in Find.
                     if (excludelist.Items[i].ToString() == "Globo")
                     {
-                        oddlist.Add("Gb");
+                        excludeTerms.Add("Gb");
                         listBox.Items.Add("Gb");
                     }
                     else
                     {
-                        oddlist.Add(excludelist.Items[i].ToString());
+                        excludeTerms.Add(excludelist.Items[i].ToString());
                         listBox.Items.Add(excludelist.Items[i].ToString());
                     }
                 }
@@ -628,21 +628,21 @@ namespace MassFinder
             query.Connection = cnn;
             query2.Connection = cnn;
 
-            if (oddlist.Count != 0)
+            if (excludeTerms.Count != 0)
             {
-                if (oddlist.Count == 1)
+                if (excludeTerms.Count == 1)
                 {
-                    teston = listBox.Items[0].ToString();
+                    term1 = listBox.Items[0].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                          " AND C1 NOT LIKE @string1 " +
                          " AND C2 NOT LIKE @string1 " +
                          " AND C3 NOT LIKE @string1 ";
                 }
-                if (oddlist.Count == 2)
+                if (excludeTerms.Count == 2)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                         " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 " +
@@ -650,11 +650,11 @@ namespace MassFinder
                         " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 ";
                 }
 
-                if (oddlist.Count == 3)
+                if (excludeTerms.Count == 3)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                          " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 " +
@@ -663,12 +663,12 @@ namespace MassFinder
                 }
 
 
-                if (oddlist.Count == 4)
+                if (excludeTerms.Count == 4)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 " +
@@ -677,13 +677,13 @@ namespace MassFinder
 
                 }
 
-                if (oddlist.Count == 5)
+                if (excludeTerms.Count == 5)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 " +
@@ -691,14 +691,14 @@ namespace MassFinder
                          " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 ";
                 }
 
-                if (oddlist.Count == 6)
+                if (excludeTerms.Count == 6)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
-                    teston6 = listBox.Items[5].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
+                    term6 = listBox.Items[5].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 " +
@@ -706,15 +706,15 @@ namespace MassFinder
                       " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6";
                 }
 
-                if (oddlist.Count == 7)
+                if (excludeTerms.Count == 7)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
-                    teston6 = listBox.Items[5].ToString();
-                    teston7 = listBox.Items[6].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
+                    term6 = listBox.Items[5].ToString();
+                    term7 = listBox.Items[6].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 " +
@@ -722,16 +722,16 @@ namespace MassFinder
                       " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7";
                 }
 
-                if (oddlist.Count == 8)
+                if (excludeTerms.Count == 8)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
-                    teston6 = listBox.Items[5].ToString();
-                    teston7 = listBox.Items[6].ToString();
-                    teston8 = listBox.Items[7].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
+                    term6 = listBox.Items[5].ToString();
+                    term7 = listBox.Items[6].ToString();
+                    term8 = listBox.Items[7].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8 " +
@@ -739,17 +739,17 @@ namespace MassFinder
                       " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7 and C3 NOT LIKE @string8";
                 }
 
-                if (oddlist.Count == 9)
+                if (excludeTerms.Count == 9)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
-                    teston6 = listBox.Items[5].ToString();
-                    teston7 = listBox.Items[6].ToString();
-                    teston8 = listBox.Items[7].ToString();
-                    teston9 = listBox.Items[8].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
+                    term6 = listBox.Items[5].ToString();
+                    term7 = listBox.Items[6].ToString();
+                    term8 = listBox.Items[7].ToString();
+                    term9 = listBox.Items[8].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8  and C1 NOT LIKE @string9" +
@@ -757,18 +757,18 @@ namespace MassFinder
                       " AND C3 NOT LIKE @string1 AND C3 NOT LIKE @string2 and C3 NOT LIKE @string3 and C3 NOT LIKE @string4 and C3 NOT LIKE @string5 and C3 NOT LIKE @string6 and C3 NOT LIKE @string7 and C3 NOT LIKE @string8  and C3 NOT LIKE @string9";
                 }
 
-                if (oddlist.Count == 10)
+                if (excludeTerms.Count == 10)
                 {
-                    teston = listBox.Items[0].ToString();
-                    teston2 = listBox.Items[1].ToString();
-                    teston3 = listBox.Items[2].ToString();
-                    teston4 = listBox.Items[3].ToString();
-                    teston5 = listBox.Items[4].ToString();
-                    teston6 = listBox.Items[5].ToString();
-                    teston7 = listBox.Items[6].ToString();
-                    teston8 = listBox.Items[7].ToString();
-                    teston9 = listBox.Items[8].ToString();
-                    teston10 = listBox.Items[9].ToString();
+                    term1 = listBox.Items[0].ToString();
+                    term2 = listBox.Items[1].ToString();
+                    term3 = listBox.Items[2].ToString();
+                    term4 = listBox.Items[3].ToString();
+                    term5 = listBox.Items[4].ToString();
+                    term6 = listBox.Items[5].ToString();
+                    term7 = listBox.Items[6].ToString();
+                    term8 = listBox.Items[7].ToString();
+                    term9 = listBox.Items[8].ToString();
+                    term10 = listBox.Items[9].ToString();
                     query.CommandText = "INSERT INTO " + resulttable + " (massid, wantedmass, mass, Tolerance,  C1, C2, C3, C4, C5) " +
                     "SELECT massid, @wanted_mass,  mass, @search_tolerance, C1, C2, C3, C4, C5 FROM " + masstable + " WHERE mass BETWEEN " + minusLimit + " AND " + plusLimit +
                            " AND C1 NOT LIKE @string1 AND C1 NOT LIKE @string2 and C1 NOT LIKE @string3 and C1 NOT LIKE @string4 and C1 NOT LIKE @string5 and C1 NOT LIKE @string6 and C1 NOT LIKE @string7 and C1 NOT LIKE @string8  and C1 NOT LIKE @string9 and C1 NOT LIKE @string10 " +
@@ -787,34 +787,34 @@ namespace MassFinder
                 query.Parameters.Add("@search_tolerance", SqlDbType.Float);
                 query.Parameters[1].Value = searchTolerance;
 
-                query.Parameters.Add("@string1", SqlDbType.NVarChar).Value = "%" + teston + "%";
+                query.Parameters.Add("@string1", SqlDbType.NVarChar).Value = "%" + term1 + "%";
                 list1.Items.Add(query.Parameters[2].Value.ToString());
 
-                query.Parameters.Add("@string2", SqlDbType.NVarChar).Value = "%" + teston2 + "%";
+                query.Parameters.Add("@string2", SqlDbType.NVarChar).Value = "%" + term2 + "%";
                 list1.Items.Add(query.Parameters[3].Value.ToString());
 
-                query.Parameters.Add("@string3", SqlDbType.NVarChar).Value = "%" + teston3 + "%";
+                query.Parameters.Add("@string3", SqlDbType.NVarChar).Value = "%" + term3 + "%";
                 list1.Items.Add(query.Parameters[4].Value.ToString());
 
-                query.Parameters.Add("@string4", SqlDbType.NVarChar).Value = "%" + teston4 + "%";
+                query.Parameters.Add("@string4", SqlDbType.NVarChar).Value = "%" + term4 + "%";
                 list1.Items.Add(query.Parameters[5].Value.ToString());
 
-                query.Parameters.Add("@string5", SqlDbType.NVarChar).Value = "%" + teston5 + "%";
+                query.Parameters.Add("@string5", SqlDbType.NVarChar).Value = "%" + term5 + "%";
                 list1.Items.Add(query.Parameters[6].Value.ToString());
 
-                query.Parameters.Add("@string6", SqlDbType.NVarChar).Value = "%" + teston6 + "%";
+                query.Parameters.Add("@string6", SqlDbType.NVarChar).Value = "%" + term6 + "%";
                 list1.Items.Add(query.Parameters[7].Value.ToString());
 
-                query.Parameters.Add("@string7", SqlDbType.NVarChar).Value = "%" + teston7 + "%";
+                query.Parameters.Add("@string7", SqlDbType.NVarChar).Value = "%" + term7 + "%";
                 list1.Items.Add(query.Parameters[8].Value.ToString());
 
-                query.Parameters.Add("@string8", SqlDbType.NVarChar).Value = "%" + teston8 + "%";
+                query.Parameters.Add("@string8", SqlDbType.NVarChar).Value = "%" + term8 + "%";
                 list1.Items.Add(query.Parameters[9].Value.ToString());
 
-                query.Parameters.Add("@string9", SqlDbType.NVarChar).Value = "%" + teston9 + "%";
+                query.Parameters.Add("@string9", SqlDbType.NVarChar).Value = "%" + term9 + "%";
                 list1.Items.Add(query.Parameters[10].Value.ToString());
 
-                query.Parameters.Add("@string10", SqlDbType.NVarChar).Value = "%" + teston10 + "%";
+                query.Parameters.Add("@string10", SqlDbType.NVarChar).Value = "%" + term10 + "%";
                 list1.Items.Add(query.Parameters[11].Value.ToString());
 
                 query.ExecuteNonQuery();
@@ -935,7 +935,7 @@ namespace MassFinder
             deleteCMD.CommandText = "DELETE FROM " + tablename;
             deleteCMD.ExecuteNonQuery();
 
-            int a = 0;
+            int rowsAffected = 0;
             int counter = 0;
 
             if (cnn.State.ToString() == "Open")
@@ -980,11 +980,10 @@ namespace MassFinder
                                 }
 
                                 cmd.Connection = cnn;
-                                // line count from CSV file
-                                a = cmd.ExecuteNonQuery();
+                                rowsAffected = cmd.ExecuteNonQuery();
                                 // ExecuteNonQuery returns the number of rows affected. The -1
                                 // check logs the line as an error without stopping the import.
-                                if (a == -1)
+                                if (rowsAffected == -1)
                                 {
                                     reporttext.AppendText("Line: " + counter + " error\n");
                                 }
@@ -1028,9 +1027,6 @@ namespace MassFinder
 
                         SqlCeCommand cmd3 = new SqlCeCommand();
                         cmd3.Connection = cnn;
-
-                        SqlCeDataAdapter adapter3 = new SqlCeDataAdapter();
-                        adapter3.SelectCommand = cmd3;
 
                         // Copies each wanted row whose Mass equals another wanted Mass plus 21.
                         // Equality is exact, with no tolerance. Example: if wanted holds 800.5 and
@@ -1793,33 +1789,33 @@ namespace MassFinder
                 SqlCeConnection cnn = new SqlCeConnection("Data Source = mass_baza.sdf; Persist Security Info=False");
                 cnn.Open();
 
-                SqlCeCommand grid3Cmd = new SqlCeCommand();
-                grid3Cmd.Connection = cnn;
+                SqlCeCommand wantedCmd = new SqlCeCommand();
+                wantedCmd.Connection = cnn;
                 // Reads wanted again after the search so the Unmatched ions tab shows the full
                 // search list next to the unmatched masses.
-                grid3Cmd.CommandText = "SELECT mass FROM wanted ORDER BY Wantedmass ASC";
-                grid3Cmd.ExecuteNonQuery();
-                SqlCeDataAdapter grid3Adapter = new SqlCeDataAdapter();
-                grid3Adapter.SelectCommand = grid3Cmd;
-                DataTable grid2Data = new DataTable();
-                grid3Adapter.Fill(grid2Data);
+                wantedCmd.CommandText = "SELECT mass FROM wanted ORDER BY Wantedmass ASC";
+                wantedCmd.ExecuteNonQuery();
+                SqlCeDataAdapter wantedAdapter = new SqlCeDataAdapter();
+                wantedAdapter.SelectCommand = wantedCmd;
+                DataTable wantedData = new DataTable();
+                wantedAdapter.Fill(wantedData);
 
                 // display masses from wanted list that are not found in search
-                nomassGridView2.DataSource = grid2Data;
+                nomassGridView2.DataSource = wantedData;
                 searchnumBox.Text = System.Convert.ToString(nomassGridView2.RowCount);
 
-                SqlCeCommand grid3Cmd2 = new SqlCeCommand();
-                grid3Cmd2.Connection = cnn;
-                grid3Cmd2.CommandText = "SELECT wantedmass FROM noresults ORDER BY Wantedmass ASC";
-                grid3Cmd2.ExecuteNonQuery();
-                SqlCeDataAdapter grid3Adapter2 = new SqlCeDataAdapter();
-                grid3Adapter2.SelectCommand = grid3Cmd2;
-                DataTable gridData12 = new DataTable();
-                grid3Adapter2.Fill(gridData12);
+                SqlCeCommand noresultsCmd = new SqlCeCommand();
+                noresultsCmd.Connection = cnn;
+                noresultsCmd.CommandText = "SELECT wantedmass FROM noresults ORDER BY Wantedmass ASC";
+                noresultsCmd.ExecuteNonQuery();
+                SqlCeDataAdapter noresultsAdapter = new SqlCeDataAdapter();
+                noresultsAdapter.SelectCommand = noresultsCmd;
+                DataTable noresultsData = new DataTable();
+                noresultsAdapter.Fill(noresultsData);
                 cnn.Close();
 
                 // display unmatched ions in separate tab
-                nomassGrid2.DataSource = gridData12;
+                nomassGrid2.DataSource = noresultsData;
                 if (nomassGrid2.ColumnCount > 0)
                 {
                     nomassGrid2.Columns[0].HeaderText = "";
