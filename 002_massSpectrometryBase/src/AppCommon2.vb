@@ -120,8 +120,7 @@ Public Class AppCommon2
         nodeWriter.Flush()
         Dim sr As New System.IO.StreamReader(ms)
         sr.BaseStream.Seek(0, System.IO.SeekOrigin.Begin)
-        Dim tString As String = sr.ReadToEnd
-        toReturn = tString
+        toReturn = sr.ReadToEnd
         Return toReturn
     End Function
 
@@ -661,8 +660,8 @@ Public Class AppCommon2
 
 
     Public Shared Sub SDUP_emptyCommentLine(ByRef anInOutSomeTextWriter As XmlTextWriter)
-        Dim mezComment As String = "                                                            "
-        anInOutSomeTextWriter.WriteComment(mezComment)
+        Dim emptyComment As String = "                                                            "
+        anInOutSomeTextWriter.WriteComment(emptyComment)
     End Sub
 
 
@@ -713,7 +712,7 @@ Public Class AppCommon2
             End If
             Dim winExplorerOptionTail As String = """"
             winExplorerOptions = winExplorerOptionHead & shellExecuteFilePath & winExplorerOptionTail
-            Dim p1 As Process = Process.Start(fileToSelect, winExplorerOptions)
+            Process.Start(fileToSelect, winExplorerOptions)
         End If
     End Sub
 

@@ -11,7 +11,6 @@ Public Class PILoutUtil
         ' Index of the last point, used to skip the tab after it.
         Dim aNumPts As Integer = anInsignalToUse.Count - 1
         For Each aSig As signalStructure In anInsignalToUse
-            Dim aValue As Double = aSig.Xsig
             asb.Append(aSig.Xsig)
             If (aLoopCounter <> aNumPts) Then
                 asb.Append(ControlChars.Tab)
@@ -50,9 +49,8 @@ Public Class PILoutUtil
         asb.Append(" in ")
         asb.Append(anInAccNum)
         asb.Append(ControlChars.NewLine)
-        Dim aDataInfoHeader As String = aDataTitle
         asb.Append("Spectrum header: ")
-        asb.Append(aDataInfoHeader)
+        asb.Append(aDataTitle)
         asb.Append(ControlChars.NewLine)
         asb.Append(ControlChars.NewLine)
         '----------------------------------------------------------
@@ -67,35 +65,21 @@ Public Class PILoutUtil
         asb.Append("Y")
         asb.Append(ControlChars.NewLine)
 
-        'Get the data-point separation
-        Dim minSeparation As Double = 10
-        Dim lastX As Double = -100
-        For Each aSig As signalStructure In anInsignalToUse
-            Dim aX As Double = aSig.Xsig
-            Dim separation As Double
-            separation = aX - lastX
-            If (separation < minSeparation) Then
-                minSeparation = separation
-            End If
-            lastX = aX
-        Next
-
         'Get the a representative data-point separation, so we can tell infer if we need to insert a zero data-point
         ' to "approximate" a line.
-        'Pre: minSeparation is set.
         Dim lastDatapointSeparation As New ArrayList
 
         'If we are measuring a data-point separation that is too big, we will be wasting time plotting "zero's" for the region 
         ' where we will probably not draw. 
         'we need at least two points to determine the separation of points. Let's pick 100 Da 
         Dim probableMax As Double = 100
-        Dim HalfMinSeparation As Double = probableMax / 2
+        Dim halfProbableMax As Double = probableMax / 2
         ' -100 marks "no window yet"; the first X opens a window of probableMax, which relies on X
         ' being non-negative.
         Dim startX As Double = -100
         Dim endX As Double = -100
         Dim aMeasuredDataPointSeparation As Double = 1000
-        lastX = -100
+        Dim lastX As Double = -100
 
         Dim aSigListLength As Integer = anInsignalToUse.Count
         Dim aSigIndex As Integer = 0
@@ -114,10 +98,6 @@ Public Class PILoutUtil
             If (separation < aMeasuredDataPointSeparation) Then
                 aMeasuredDataPointSeparation = separation
             End If
-            If (aSigIndex = aSigListLength) Then
-                Dim aDummy As Integer = 7
-            End If
-
             If (aX > endX) Or (aSigIndex = aSigListLength) Then
                 ' The last point forces a record whose window ends past it, so the lookup below
                 ' finds a window for every X.
@@ -126,7 +106,7 @@ Public Class PILoutUtil
                 End If
                 ' A window whose smallest spacing exceeds 50 is too sparse to measure, so it is
                 ' widened by another 100 instead of being recorded; the last one is recorded.
-                If (aMeasuredDataPointSeparation > HalfMinSeparation) AndAlso (aSigIndex <> aSigListLength) Then
+                If (aMeasuredDataPointSeparation > halfProbableMax) AndAlso (aSigIndex <> aSigListLength) Then
                     endX = endX + probableMax
                 Else
                     Dim aStruct As datapointSeparationInfoStructure
@@ -173,8 +153,7 @@ Public Class PILoutUtil
                 asb.Append(ControlChars.Tab)
                 asb.Append(0)
                 asb.Append(ControlChars.NewLine)
-                Dim lastPointMinus10 As Double = X - midSeparation
-                asb.Append(lastPointMinus10)
+                asb.Append(X - midSeparation)
                 asb.Append(ControlChars.Tab)
                 asb.Append(0)
                 asb.Append(ControlChars.NewLine)

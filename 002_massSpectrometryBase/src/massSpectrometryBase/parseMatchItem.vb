@@ -6,13 +6,13 @@ Public Structure parseMatchItemStructure
     Public defaultComment As String
 
     Shared Function defaultValues() As parseMatchItemStructure
-        Dim level1 As parseMatchItemStructure
-        level1.defaultComment = "Some default comment."
-        level1.regularExpression = "thisWillProbablyMatchNothing"
+        Dim toReturn As parseMatchItemStructure
+        toReturn.defaultComment = "Some default comment."
+        toReturn.regularExpression = "thisWillProbablyMatchNothing"
         ' Slope 1 and offset 0 leave a matched value unchanged, e.g. 5 maps to 5.
-        level1.slope2 = 1
-        level1.offset2 = 0
-        Return level1
+        toReturn.slope2 = 1
+        toReturn.offset2 = 0
+        Return toReturn
     End Function
 End Structure
 

@@ -16,10 +16,9 @@ Public Class tagging
             ' Skip the 7 characters of "MTAGS: " so the first tag starts right after the marker.
             aTagsStartPos = aTagsStartPos + 7
             Dim aSentinelPos As Integer = anInEmbeddedTags.IndexOf(".", aTagsStartPos)
-            Dim aTagLength As Integer = aSentinelPos - aTagsStartPos
             Dim aTagPos As Integer
             Dim aCommaPos As Integer
-            Dim tCommaPos As Integer
+            Dim aTagLength As Integer
             aTagPos = aTagsStartPos
             aCommaPos = aTagPos
             ' Only text ended by a comma becomes a tag. outputTags writes a comma after every tag,
@@ -28,8 +27,8 @@ Public Class tagging
             Do While (aCommaPos <= aSentinelPos) AndAlso (aCommaPos >= 0)
                 aCommaPos = anInEmbeddedTags.IndexOf(",", aTagPos)
                 If (aCommaPos >= 0) AndAlso (aCommaPos < aSentinelPos) Then
-                    tCommaPos = aCommaPos - aTagPos
-                    Dim anExtractedTag As String = anInEmbeddedTags.Substring(aTagPos, tCommaPos)
+                    aTagLength = aCommaPos - aTagPos
+                    Dim anExtractedTag As String = anInEmbeddedTags.Substring(aTagPos, aTagLength)
                     Dim aTagValue As New taggingStruct
                     aTagValue.tag2 = anExtractedTag
                     If (aRetTags Is Nothing) Then aRetTags = New List(Of taggingStruct)()
@@ -38,8 +37,6 @@ Public Class tagging
                     aTagPos = aCommaPos
                 End If
             Loop
-        Else
-            Dim aDummy As Integer = 2
         End If
         Return aRetTags
     End Function
@@ -59,8 +56,6 @@ Public Class tagging
                 anInOutScratch.Append(",")
             Next
             anInOutScratch.Append(".")
-        Else
-            Dim aDummy As Integer = 2
         End If
         Return anInOutScratch.ToString()
     End Function
@@ -72,8 +67,6 @@ Public Class tagging
         If Not (anInTags Is Nothing) Then
             Trace.Assert(anInTags.Count > 0, "PIL ASSERT. anInTags is empty. In outputTags().")
             anInOutScratch.Append(anInTags(0).tag2)
-        Else
-            Dim aDummy As Integer = 2
         End If
         Return anInOutScratch.ToString()
     End Function
